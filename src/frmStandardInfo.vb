@@ -174,7 +174,7 @@ Public Class frmStandardInfo
     AusblendTimer.AutoReset = False
     AusblendTimer.Interval = Settings.GetSettingWithDefault("InfoAnzeigeDauer", 2500)
 
-    lblText.Font = New Font(Settings.GetSettingWithDefault("InfoFontName", "Microsoft Sans Serif"), Settings.GetSettingWithDefault("InfoFontSize", 36), xFontStyle)
+    lblText.Font = New Font(Settings.GetSettingWithDefault("InfoFontName", "Microsoft Sans Serif"), CSng(Settings.GetSettingWithDefault("InfoFontSize", 36)), xFontStyle)
     SetHeight()
 
     Me.Width = Screen.PrimaryScreen.WorkingArea.Right
