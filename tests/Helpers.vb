@@ -50,10 +50,9 @@ Friend Module Helpers
     ''' <summary>
     ''' A settings manager on a new file of its own, set as the library's Settings.
     ''' </summary>
-    Public Function NewSettings() As clsSettingsManager
+    Public Sub NewSettings()
         Settings = New clsSettingsManager(NewPath())
-        Return Settings
-    End Function
+    End Sub
 
     ''' <summary>
     ''' A path in the temporary folder where no file is yet.
