@@ -153,6 +153,7 @@ Public Class frmStandardInfo
   End Property
 
   Public Sub Destroy() Implements X10Interfaces.IInfo.Destroy
+    AusblendTimer.Dispose()
     Me.Close()
     Me.Dispose()
   End Sub
@@ -193,6 +194,7 @@ Public Class frmStandardInfo
   Public Sub ShowOptions() Implements X10Interfaces.IInfo.ShowOptions
     Dim OptionsForm As New frmInfoOptions(Me)
     OptionsForm.ShowDialog()
+    OptionsForm.Dispose()
   End Sub
   Public Overloads Sub Show(ByVal xInfoWichtigKeit As EnumInfowichtigkeit, ByVal Text As String) Implements X10Interfaces.IInfo.Show
     If Me.InvokeRequired Then
@@ -205,9 +207,9 @@ Public Class frmStandardInfo
         If InfoVisible Then
           AusblendTimer.Stop()
           AusblendTimer.Start()
-          ' While visible, a Mode above 1 means wait or scroll. SetText stopped that phase, so the
-          ' new text is checked again.
-          If Mode > 1 Then
+          ' While visible, any Mode but 1 means idle, wait or scroll. SetText stopped that phase, so
+          ' the new text is checked again. A fade-in (1) checks it when it ends.
+          If Mode <> 1 Then
             CheckIfScrollingIsNeeded()
           End If
         Else
@@ -231,7 +233,7 @@ Public Class frmStandardInfo
         SetText(Text)
         If InfoVisible Then
           AusblendTimer.Stop()
-          If Mode > 1 Then
+          If Mode <> 1 Then
             CheckIfScrollingIsNeeded()
           End If
         Else

@@ -25,9 +25,9 @@ Public Module modExchange
         'Wird von GetNumber-Delegate aufgerufen
         Dim Result As String
         Result = InputBox("Bitte geben Sie eine Zahl ein", Title, Given)
-        ' Non-numeric input never calls ResultDelegate. This includes the empty string that
-        ' InputBox returns on cancel.
-        If IsNumeric(Result) Then
+        ' Non-numeric input, or a number that CInt cannot hold, never calls ResultDelegate. This
+        ' includes the empty string that InputBox returns on cancel.
+        If IsNumeric(Result) AndAlso Math.Round(CDbl(Result)) >= Integer.MinValue AndAlso Math.Round(CDbl(Result)) <= Integer.MaxValue Then
             ResultDelegate(CInt(Result))
         End If
     End Sub

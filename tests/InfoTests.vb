@@ -55,6 +55,25 @@ Public Class InfoTests
     End Sub
 
     <Fact>
+    Public Sub ATooLongTextForTheShownBannerScrollsAndThenHidesInBothForms()
+        Dim Text As String = "Wohnzimmer"
+        While TextRenderer.MeasureText(Text, Banner.InfoFont).Width < Banner.Width + 40
+            Text &= " Licht"
+        End While
+        For Each Show As Action(Of String) In {Sub(T As String) Info.Show(EnumInfowichtigkeit.Alle, T),
+                                               Sub(T As String) Info.Show(EnumInfowichtigkeit.Alle, T, True, True)}
+            Banner.Destroy()
+            Banner = New frmStandardInfo With {.AnzeigeDauer = 300, .EnableFading = False}
+            Info = Banner
+            Show("Kurz")
+            Assert.True(WaitFor(Function() Banner.Visible))
+            Show(Text)
+            Assert.True(WaitFor(Function() Label().Left < 0))
+            Assert.True(WaitFor(Function() Not Banner.Visible, 15000))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub ANewBannerStartsWithTheStoredLook()
         Banner.PositionX = 30
         Banner.PositionY = 500
