@@ -39,14 +39,21 @@ Public Class InfoTests
         Assert.True(WaitFor(Function() Not Banner.Visible))
     End Sub
 
-    <Fact>
-    Public Sub ATextWiderThanTheBannerScrollsAndThenHides()
-        Banner.EnableFading = False
+    ''' <summary>
+    ''' A text at least 40 px wider than the banner in its font.
+    ''' </summary>
+    Private Function TooLongText() As String
         Dim Text As String = "Wohnzimmer"
         While TextRenderer.MeasureText(Text, Banner.InfoFont).Width < Banner.Width + 40
             Text &= " Licht"
         End While
-        Info.Show(EnumInfowichtigkeit.Alle, Text)
+        Return Text
+    End Function
+
+    <Fact>
+    Public Sub ATextWiderThanTheBannerScrollsAndThenHides()
+        Banner.EnableFading = False
+        Info.Show(EnumInfowichtigkeit.Alle, TooLongText())
         Assert.True(WaitFor(Function() Banner.Visible))
         Assert.Equal(0, Label().Left)
         Assert.True(WaitFor(Function() Label().Left < 0))
@@ -56,10 +63,7 @@ Public Class InfoTests
 
     <Fact>
     Public Sub ATooLongTextForTheShownBannerScrollsAndThenHidesInBothForms()
-        Dim Text As String = "Wohnzimmer"
-        While TextRenderer.MeasureText(Text, Banner.InfoFont).Width < Banner.Width + 40
-            Text &= " Licht"
-        End While
+        Dim Text As String = TooLongText()
         For Each Show As Action(Of String) In {Sub(T As String) Info.Show(EnumInfowichtigkeit.Alle, T),
                                                Sub(T As String) Info.Show(EnumInfowichtigkeit.Alle, T, True, True)}
             Banner.Destroy()
