@@ -27,19 +27,19 @@ Public Class frmInfoOptions
     End Sub
 
     Private Sub cmdSchriftart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSchriftart.Click
-        Dim A As New FontDialog
+        Dim SchriftDialog As New FontDialog
         ' The dialog opens on the current font; Cancel keeps it.
-        A.Font = frm.InfoFont
-        If A.ShowDialog = Windows.Forms.DialogResult.OK Then
-            frm.InfoFont = A.Font
+        SchriftDialog.Font = frm.InfoFont
+        If SchriftDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
+            frm.InfoFont = SchriftDialog.Font
         End If
     End Sub
 
     Private Sub cmdSchriftfarbe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSchriftfarbe.Click
-        Dim A As New ColorDialog
-        A.Color = frm.InfoColor
-        If A.ShowDialog = Windows.Forms.DialogResult.OK Then
-            frm.InfoColor = A.Color
+        Dim FarbDialog As New ColorDialog
+        FarbDialog.Color = frm.InfoColor
+        If FarbDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
+            frm.InfoColor = FarbDialog.Color
         End If
     End Sub
 
@@ -53,12 +53,12 @@ Public Class frmInfoOptions
     End Sub
 
     Private Sub chkInfoEinblendeEffekt_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkInfoEinblendeEffekt.CheckedChanged
-        If pr Then Exit Sub
+        If Loading Then Exit Sub
         frm.EnableFading = Me.chkInfoEinblendeEffekt.Checked
     End Sub
 
     Private Sub numInfoAnzeigeDauer_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numInfoAnzeigeDauer.ValueChanged
-        If pr Then Exit Sub
+        If Loading Then Exit Sub
         Info.AnzeigeDauer = Decimal.ToInt32(Me.numInfoAnzeigeDauer.Value)
     End Sub
 
@@ -67,7 +67,7 @@ Public Class frmInfoOptions
     ''' Stays True until Load finishes, so the designer's initial values and the values copied in
     ''' during Load do not trigger the change handlers and overwrite the live settings.
     ''' </summary>
-    Private pr As Boolean = True
+    Private Loading As Boolean = True
     ''' <summary>
     ''' Every change is written straight to xFrm; closing does not undo anything.
     ''' </summary>
@@ -83,7 +83,7 @@ Public Class frmInfoOptions
         Me.chkInfoEinblendeEffekt.Checked = frm.EnableFading
         ' Info.AnzeigeDauer must lie within 1 to 60000, or setting Value throws.
         Me.numInfoAnzeigeDauer.Value = Info.AnzeigeDauer
-        pr = False
+        Loading = False
     End Sub
 
     Dim frm As frmStandardInfo
