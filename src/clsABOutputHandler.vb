@@ -182,7 +182,7 @@ Public MustInherit Class clsABOutputHandler
             ' The mode is written as its decimal text in front of the value, e.g. mode 3 and "abc"
             ' give "3abc". DoHandlingForActions reads just one character, so the mode has to stay
             ' a single digit.
-            TheOutputHandler.AdditionalInformation = Result & (ReturnValue)
+            TheOutputHandler.AdditionalInformation = Result & ReturnValue
             Return True
         End If
     End Function  '############################################

@@ -27,7 +27,7 @@ Public Class clsSettingsManager
                         If .Name = "Setting" Then
                             ' Any element named Setting counts. A duplicate or missing Name makes
                             ' Add throw, which ends in the Catch below and deletes the file.
-                            mSettings.Add(CStr(.GetAttribute("Name")), CStr(.GetAttribute("Value")))
+                            mSettings.Add(.GetAttribute("Name"), .GetAttribute("Value"))
                         End If
                     End While
                     .Close()

@@ -169,7 +169,7 @@ Public Class frmStandardInfo
     Dim xFontStyle As FontStyle = CInt(Settings.GetSettingWithDefault("InfoFontStyle", CInt(FontStyle.Bold)))
     ActInfoWichtigkeit = CInt(Settings.GetSettingWithDefault("InfoWichtigkeit", CInt(EnumInfowichtigkeit.Alle)))
     DoFading = Settings.GetSettingWithDefault("FadeInfoForm", True)
-    PositionY = CInt(Settings.GetSettingWithDefault("InfoTop", CInt(Screen.PrimaryScreen.WorkingArea.Bottom - 5)))
+    PositionY = CInt(Settings.GetSettingWithDefault("InfoTop", Screen.PrimaryScreen.WorkingArea.Bottom - 5))
     PositionX = CInt(Settings.GetSettingWithDefault("InfoLeft", 0))
 
     AusblendTimer.AutoReset = False
